@@ -269,7 +269,7 @@ Friend Class frmGPSContents
         sOrig = Replace(sOrig, Chr(34), "")
         sOrig = Replace(sOrig, "'", "")
         iLen = Len(dictGPS.Item("Feet"))
-        sChar = Mid(sOrig, Len(sOrig) - iLen + 1, iLen)
+        sChar = Mid(sOrig, Math.Max(Len(sOrig) - iLen + 1, 1), iLen)
         ' The suffix match ignores case. A feet suffix is only removed; a mile suffix is also
         ' scaled, so a factor of 5280 turns "0.5" miles into 2640.
         If StrComp(dictGPS.Item("Feet"), sChar, CompareMethod.Text) = 0 Then
@@ -278,7 +278,7 @@ Friend Class frmGPSContents
             If IsNumeric(sOrig) Then dConv = sOrig
         Else
             iLen = Len(dictGPS.Item("Mile"))
-            sChar = Mid(sOrig, Len(sOrig) - iLen + 1, iLen)
+            sChar = Mid(sOrig, Math.Max(Len(sOrig) - iLen + 1, 1), iLen)
             If StrComp(dictGPS.Item("Mile"), sChar, CompareMethod.Text) = 0 Then
                 sOrig = Trim(Mid(sOrig, 1, Len(sOrig) - iLen))
                 'Check to see that remaining characters make number
@@ -307,7 +307,7 @@ Friend Class frmGPSContents
         sFile = Trim(sFile)
         If Len(sFile) > 0 Then
             Call SaveRace(sFile)
-            DefInstance.Hide()
+            Me.Close()
         Else
             MsgBox("File name not entered", MsgBoxStyle.OKOnly, "GPS Processing")
         End If

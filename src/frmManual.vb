@@ -205,10 +205,10 @@ Friend Class frmManual
 					sMeasure = Mid(sMeasure, iStart + 1)
 					iStart = InStr(1, sMeasure, "%")
 					sMeasure = Mid(sMeasure, 1, iStart - 1)
-					'Write incline; length; cumulative feet
+					'Write incline; length; cumulative feet after this leg
+					iCumulative = iCumulative + iLength
 					sOut = Trim(sMeasure) & ";" & Trim(Str(iLength)) & ";" & Trim(Str(iCumulative))
 					fsStreamWriter.WriteLine(sOut)
-					iCumulative = iCumulative + iLength
 				End If
 			Next i
 		End If

@@ -313,14 +313,14 @@ SendSoundErr:
         On Error GoTo SetupFrm
 
         Me.frmCopy.Show()
-        System.Windows.Forms.Form.ActiveForm.TopMost = True
+        Me.frmCopy.TopMost = True
         Me.frmCopy.BringToFront()
         Exit Sub
 SetupFrm:
         On Error GoTo 0
         Me.frmCopy = New frmCopy
         Me.frmCopy.Show()
-        System.Windows.Forms.Form.ActiveForm.TopMost = True
+        Me.frmCopy.TopMost = True
 
 	End Sub
 	
@@ -546,7 +546,7 @@ LoadGraphErr:
 
         Me.frmGPSContents.sGPSFile = sGPSFile
         Me.frmGPSContents.Show()
-        System.Windows.Forms.Form.ActiveForm.TopMost = True
+        Me.frmGPSContents.TopMost = True
         Me.frmGPSContents.BringToFront()
         Exit Sub
 SetupFrm:
@@ -554,7 +554,7 @@ SetupFrm:
         Me.frmGPSContents = New frmGPSContents
         Me.frmGPSContents.sGPSFile = sGPSFile
         Me.frmGPSContents.Show()
-        System.Windows.Forms.Form.ActiveForm.TopMost = True
+        Me.frmGPSContents.TopMost = True
     End Sub
 
     Public Sub InclineInc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles InclineInc.Click
@@ -709,7 +709,7 @@ SetupFrm:
                                 dThis = InclineCheck(CDbl(arrStr(0)))
                                 If iLeg = 0 Then
                                     dLastIncline = dThis
-                                    dLegLength = dLength
+                                    dLegLength = 0
                                     iLeg = iLeg + 1
                                 End If
                                 If dThis = dLastIncline Then
@@ -795,14 +795,14 @@ LengthErr:
 
 
         Me.frmManualFile.Show()
-        System.Windows.Forms.Form.ActiveForm.TopMost = True
+        Me.frmManualFile.TopMost = True
         Me.frmManualFile.BringToFront()
 		Exit Sub
 SetupFrm:
         On Error GoTo 0
         Me.frmManualFile = New frmManualFile
         Me.frmManualFile.Show()
-        System.Windows.Forms.Form.ActiveForm.TopMost = True
+        Me.frmManualFile.TopMost = True
     End Sub
 	
     Public Sub Mile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Mile.Click
