@@ -1,6 +1,7 @@
 ' Stand-in for the VB6 compatibility library's DriveListBox, DirListBox and FileListBox (the
 ' library is not to be had here): plain Windows Forms list boxes over this machine's folders.
 Imports System.IO
+Imports System.Linq
 
 Namespace Microsoft.VisualBasic.Compatibility.VB6
 
@@ -110,11 +111,14 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             MyBase.Refresh()
         End Sub
 
+        ''' <summary>
+        ''' The list, and so the selection, is kept while the files stay the same.
+        ''' </summary>
         Private Sub ListFiles()
+            Dim sFiles() As String = Array.ConvertAll(Directory.GetFiles(sPath, sPattern), AddressOf System.IO.Path.GetFileName)
+            If sFiles.SequenceEqual(Items.Cast(Of String)) Then Exit Sub
             Items.Clear()
-            For Each sFile As String In Directory.GetFiles(sPath, sPattern)
-                Items.Add(System.IO.Path.GetFileName(sFile))
-            Next
+            Items.AddRange(sFiles)
         End Sub
     End Class
 
