@@ -56,7 +56,9 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
                 sPath = System.IO.Path.GetFullPath(Value)
                 Items.Clear()
                 If Directory.GetParent(sPath) IsNot Nothing Then Items.Add("..")
-                For Each sDir As String In Directory.GetDirectories(sPath)
+                Dim sDirs() As String = Directory.GetDirectories(sPath)
+                Array.Sort(sDirs)
+                For Each sDir As String In sDirs
                     Items.Add(System.IO.Path.GetFileName(sDir))
                 Next
                 RaiseEvent Change(Me, EventArgs.Empty)
@@ -116,6 +118,7 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         ''' </summary>
         Private Sub ListFiles()
             Dim sFiles() As String = Array.ConvertAll(Directory.GetFiles(sPath, sPattern), AddressOf System.IO.Path.GetFileName)
+            Array.Sort(sFiles)
             If sFiles.SequenceEqual(Items.Cast(Of String)) Then Exit Sub
             Items.Clear()
             Items.AddRange(sFiles)

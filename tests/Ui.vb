@@ -21,6 +21,8 @@ Public MustInherit Class FormTest
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Dispose()
         Next
+        Directory.SetCurrentDirectory(Path.GetTempPath())
+        Directory.Delete(Folder, True)
     End Sub
 
     ''' <summary>
