@@ -12,7 +12,6 @@ Namespace AxMSChart20Lib
 
         Private ReadOnly lstValue As New List(Of Double)
         Private ReadOnly lstLabel As New List(Of String)
-        Private iRow As Integer = 1
 
         Public Property DataSource As Object
         Public Property OcxState As AxHost.State
@@ -51,31 +50,24 @@ Namespace AxMSChart20Lib
         ''' <summary>
         ''' Rows are numbered from 1.
         ''' </summary>
-        Public Property Row As Short
-            Get
-                Return CShort(iRow)
-            End Get
-            Set(ByVal Value As Short)
-                iRow = Value
-            End Set
-        End Property
+        Public Property Row As Short = 1
 
         Public Property Data As String
             Get
-                Return CStr(lstValue(iRow - 1))
+                Return CStr(lstValue(Row - 1))
             End Get
             Set(ByVal Value As String)
-                lstValue(iRow - 1) = CDbl(Value)
+                lstValue(Row - 1) = CDbl(Value)
                 Invalidate()
             End Set
         End Property
 
         Public Property RowLabel As String
             Get
-                Return lstLabel(iRow - 1)
+                Return lstLabel(Row - 1)
             End Get
             Set(ByVal Value As String)
-                lstLabel(iRow - 1) = Value
+                lstLabel(Row - 1) = Value
                 Invalidate()
             End Set
         End Property

@@ -33,12 +33,11 @@ Public MustInherit Class FormTest
     End Function
 
     ''' <summary>
-    ''' Calls a member of the forms or modules that is not public, such as an event handler.
+    ''' Calls a member of a form that is not public, such as an event handler.
     ''' </summary>
     Protected Shared Function Run(ByVal target As Object, ByVal sName As String, ParamArray args() As Object) As Object
-        Dim tp As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
-        Dim m As MethodInfo = tp.GetMethod(sName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.Static)
-        Return m.Invoke(If(TypeOf target Is Type, Nothing, target), args)
+        Dim m As MethodInfo = target.GetType().GetMethod(sName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+        Return m.Invoke(target, args)
     End Function
 
     Protected Shared Sub Handle(ByVal target As Object, ByVal sHandler As String)
