@@ -108,7 +108,12 @@ Friend Class frmCopy
             End If
 
             ' Files have diff path do copy
-            System.IO.File.Copy(SourceFile, DestFile)
+            Try
+                System.IO.File.Copy(SourceFile, DestFile)
+            Catch ex As Exception
+                MsgBox("Copy failed: " & ex.Message, MsgBoxStyle.Critical, "Copy Race")
+                Exit Sub
+            End Try
             Me.Close()
 
     End Sub

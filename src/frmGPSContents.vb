@@ -80,7 +80,8 @@ Friend Class frmGPSContents
         'Reads the permanent GPS folder for the last GPS file reviewed in this process.
         If Not System.IO.File.Exists(lblGPS.Text) Then
             MsgBox("GPS file is not found", MsgBoxStyle.Critical, "GPS Processing")
-            DefInstance.Hide()
+            Me.Close()
+            Exit Sub
         End If
         Dim iCount As Short
         Dim obj As System.IO.StreamReader
@@ -111,7 +112,7 @@ Friend Class frmGPSContents
                 End If
             Loop
         Catch ex
-            'Do nothing, since field is blank
+            MsgBox("GPS file could not be read: " & ex.Message, MsgBoxStyle.Critical, "GPS Processing")
         Finally
             If Not obj Is Nothing Then obj.Close()
         End Try
@@ -302,6 +303,7 @@ Friend Class frmGPSContents
         Dim sFile As String
         If Len(Trim(Me.txtDesc.Text)) = 0 Then
             MsgBox("Please enter a description for the race", MsgBoxStyle.OKOnly, "GPS Processing")
+            Exit Sub
         End If
         sFile = InputBox("Please enter the file name for the saved race", "File Name")
         sFile = Trim(sFile)
@@ -346,6 +348,7 @@ Friend Class frmGPSContents
 
     Private Sub lstProcessed_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstProcessed.SelectedIndexChanged
         Dim sAns, sMsg() As String
+        If Me.lstProcessed.SelectedIndex < 0 Then Exit Sub
         sMsg = Split(Me.lstProcessed.Text, ";")
         sAns = "Altitude: " & sMsg(0) & vbCrLf
         sAns = sAns & "Leg Length: " & sMsg(1) & vbCrLf

@@ -108,6 +108,7 @@ Friend Class frmManual
 
 	Private Sub cmdClear_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClear.Click
 		lstRace.Items.Clear()
+		txtCumulativeFeet.Text = "0"
 	End Sub
 
 	Private Sub cmdDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDelete.Click
@@ -246,6 +247,7 @@ Friend Class frmManual
 		'Retrieve existing file and populate the listbox lstRace
 		Dim Stream As StreamReader = Nothing
 		Dim i As Short
+		Dim iPos As Short
 		Dim sIn As String
 		Dim sLength As String
 		Dim sIncline As String
@@ -255,28 +257,29 @@ Friend Class frmManual
 			Stream = File.OpenText(txtFile.Text)
 			i = 0
 			Do
-				'Read data until line reads Nothing
+				'Read data until the end of the file
 				sIn = Trim(Stream.ReadLine)
 				i = i + 1
 				' The first line is the description. Each later line is incline;length;cumulative,
 				' and the cumulative field is ignored because the total is recomputed.
 				If i = 1 Then txtDescription.Text = sIn
 				If i > 1 And Len(sIn) > 0 Then
-					i = InStr(1, sIn, ";")
-					If i > 0 Then 'Data exists for occuring rank
-						sIncline = Mid(sIn, 1, i - 1)
-						sIn = Mid(sIn, i + 1)
-						i = InStr(1, sIn, ";")
-						If i > 0 Then
-							sLength = Mid(sIn, 1, i - 1)
+					iPos = InStr(1, sIn, ";")
+					If iPos > 0 Then 'Data exists for occuring rank
+						sIncline = Mid(sIn, 1, iPos - 1)
+						sIn = Mid(sIn, iPos + 1)
+						iPos = InStr(1, sIn, ";")
+						If iPos > 0 Then
+							sLength = Mid(sIn, 1, iPos - 1)
 							If IsNumeric(sLength) And IsNumeric(sIncline) Then ExistingRaceLeg(sLength, sIncline)
 						End If
 					End If
 				End If
-			Loop Until sIn Is Nothing
+			Loop Until Stream.EndOfStream
 		Catch ex As Exception
+			MsgBox("Race file could not be read: " & ex.Message, MsgBoxStyle.Critical, "Error")
 		End Try
-		Stream.Close()
+		If Stream IsNot Nothing Then Stream.Close()
 		lstRace.Refresh()
 	End Sub
 
@@ -463,6 +466,7 @@ Friend Class frmManual
 		' Pointing at an existing file replaces the list with that file's legs.
 		If File.Exists(txtFile.Text) Then
 			lstRace.Items.Clear()
+			txtCumulativeFeet.Text = "0"
 			Call LoadExisting()
 		End If
 	End Sub

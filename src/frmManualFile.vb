@@ -78,12 +78,12 @@ Friend Class frmManualFile
 		'
 		'Note: have to be asther an rac extension...
 		strText = Mid(strFile, Len(strFile) - 3, 4)
-		' The comparison ignores case; a name that is only ".rac" after a slash, such as
+		' The comparison ignores case; a name that is only ".rac", alone or after a slash such as
 		' "C:\.rac", is rejected.
 		If StrComp(strText, ".rac", 1) <> 0 Then
 			GoTo LTreadmiller
 		Else
-			strText = Mid(strFile, Len(strFile) - 4, 5)
+			strText = Mid("\" & strFile, Len(strFile) - 3, 5)
 			If StrComp(strText, "\" & ".rac", 1) = 0 Or StrComp(strText, "/" & ".rac", 1) = 0 Then
 				GoTo LTreadmiller
 			End If
@@ -126,7 +126,7 @@ LExitSub:
 		filRaces.Path = strHolder
 		txtFile.Text = dirRaces.Path
 		If Len(txtFile.Text) > 3 Then
-			txtFile.Text = strHolder & "\"
+			txtFile.Text = txtFile.Text & "\"
 		End If
 999: 
 		Exit Sub

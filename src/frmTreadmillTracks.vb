@@ -683,8 +683,7 @@ SetupFrm:
 120:    iLeg = 0 : dLastIncline = 0 : dLegLength = 0
 
 200:    Try
-            ' Any exception while opening or reading ends the read quietly and keeps the legs
-            ' already listed.
+            ' Any exception while opening or reading ends the read and makes ReadFile False.
             srFile = System.IO.File.OpenText(Me.lblFile.Text)
 210:        Do
                 iCount = iCount + 1
@@ -701,7 +700,7 @@ SetupFrm:
                             sData = sLine
                             'Skip if not numeric
                             arrStr = Split(sData, ";", 3)
-                            If IsNumeric(arrStr(0)) And IsNumeric(arrStr(1)) And IsNumeric(arrStr(2)) Then
+                            If UBound(arrStr) = 2 AndAlso IsNumeric(arrStr(0)) AndAlso IsNumeric(arrStr(1)) AndAlso IsNumeric(arrStr(2)) Then
                                 ' The third field is a running total, so the last numeric line
                                 ' leaves the race length in dTotalLengthFeet.
                                 dTotalLengthFeet = CDbl(arrStr(2))
@@ -729,6 +728,7 @@ SetupFrm:
                 End Select
             Loop While sLine IsNot Nothing
         Catch Ex As Exception
+            ReadFile = False
         End Try
 
 
@@ -740,7 +740,7 @@ SetupFrm:
 
 410:    Call DisplayTotalLength()
 
-900:    srFile.Close() : srFile = Nothing
+900:    If srFile IsNot Nothing Then srFile.Close() : srFile = Nothing
 
         Exit Function
 
@@ -766,7 +766,7 @@ SetupFrm:
 
         ' A speed below the minimum falls back to the last saved speed, or to the minimum if that
         ' is not numeric.
-        If CInt(txtSpeed.Text) < dictTread.Item("MinSpeed") Then
+        If CDbl(txtSpeed.Text) < dictTread.Item("MinSpeed") Then
             txtSpeed.Text = dictTread.Item("LastSpeed")
             If Not IsNumeric(txtSpeed.Text) Then
                 txtSpeed.Text = dictTread.Item("MinSpeed")
@@ -879,12 +879,12 @@ SetupFrm:
         End If
 
         ' Mid takes everything after "Length:" to the end; the unit and the incline text are then
-        ' cut at the first "ft" or "m".
+        ' cut at the first space after the number.
         iPos = InStr(1, s, "Length:", CompareMethod.Text) + 7
         iLength = InStr(iPos, s, vbTab)
         s = Trim(Mid(s, iPos, iLength))
 
-        iPos = InStr(1, s, "ft")
+        iPos = InStr(1, s, " ")
         If iPos > 0 Then s = Trim(Mid(s, 1, iPos - 1))
         iPos = InStr(1, s, "m")
         If iPos > 0 Then s = Trim(Mid(s, 1, iPos - 1))
@@ -955,7 +955,7 @@ SetupFrm:
         iLength = InStr(iPos, s, vbTab)
         s = Trim(Mid(s, iPos, iLength))
 
-        iPos = InStr(1, s, "ft")
+        iPos = InStr(1, s, " ")
         If iPos > 0 Then s = Trim(Mid(s, 1, iPos - 1))
         iPos = InStr(1, s, "m")
         If iPos > 0 Then s = Trim(Mid(s, 1, iPos - 1))

@@ -55,6 +55,7 @@ Module modProc
         Catch ex As Exception
             ' A zero count forces the defaults below.
             iCount = 0
+            If ioStream IsNot Nothing Then ioStream.Close()
         End Try
 
         If iCount < 6 Then
@@ -202,7 +203,7 @@ ErrorInclineCheck:
             End If
             ReadTreadmillIni = dictTreadmill
         End If
-        ioStream.Close()
+        If ioStream IsNot Nothing Then ioStream.Close()
     End Function
     Private Function DefaultTreadmillIni() As SortedList
         Dim dictTreadmill As New SortedList

@@ -39,7 +39,7 @@ Module modSound
             temp2 = Math.Sin(i * temp) * huge
             ' Negative samples are folded into the unsigned range so that Hex gives at most four
             ' digits.
-            If temp2 < 0 Then temp2 = 65535.0 + temp2
+            If temp2 < 0 Then temp2 = 65536.0 + temp2
 
             sHex = Hex(temp2)
 
@@ -60,9 +60,9 @@ Module modSound
         PhaseHex(1) = StringToHex(I5)
 
         If Stereo Then
-            sWaveHeader = StringToHex("52494646C58C000057415645666D7420100000000100020044AC000010B102000400100064617461A18C0000")
+            sWaveHeader = StringToHex("52494646C48C000057415645666D7420100000000100020044AC000010B102000400100064617461A08C0000")
         Else
-            sWaveHeader = StringToHex("524946467646000057415645666D7420100000000100010044AC000088580100020010006461746152460000")
+            sWaveHeader = StringToHex("524946467446000057415645666D7420100000000100010044AC000088580100020010006461746150460000")
         End If
 
         Exit Sub

@@ -13,6 +13,8 @@ Public Class DialogTests
         Dim pick As frmManualFile = Field(main, "frmManualFile")
         Assert.True(pick.TopMost)
         Assert.False(main.TopMost)
+        pick.txtFile.Text = ""
+        Assert.Equal({"File does not have an rac extension"}, Answer(Sub() pick.cmdSelect.PerformClick()))
         pick.dirRaces.Path = Folder
         pick.txtFile.Text &= "hill"
         pick.cmdSelect.PerformClick()
@@ -56,6 +58,30 @@ Public Class DialogTests
         main.FileSelected()
         Assert.Equal(3, main.lstRaces.Items.Count)
         Assert.Equal("Length: 1.09 mi", main.lblTotalLength.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ExistingRaceReplacesTheLegsAndTheirTotal()
+        File.WriteAllLines("hill.rac", {"Hill", "2;2640;2640", "4;2640;5280"})
+        File.Copy("hill.rac", "locked.rac")
+        Dim race As frmManual = frmManual.DefInstance
+        race.Show()
+        race.txtLength.Text = "100"
+        race.txtIncline.Text = "3"
+        race.cmdAdd.PerformClick()
+
+        Assert.Empty(Answer(Sub() race.txtFile.Text = Path.Combine(Folder, "hill.rac")))
+        Assert.Equal("Hill", race.txtDescription.Text)
+        Assert.Equal({"Length: 2640 ft" & vbTab & "Incline: 2%", "Length: 2640 ft" & vbTab & "Incline: 4%"}, race.lstRace.Items.Cast(Of String).ToArray())
+        Assert.Equal("1 mi", race.txtCumulative.Text)
+
+        race.cmdClear.PerformClick()
+        Assert.Equal("0 mi", race.txtCumulative.Text)
+
+        Using lock As New FileStream("locked.rac", FileMode.Open, FileAccess.Read, FileShare.None)
+            Assert.StartsWith("Race file could not be read", Answer(Sub() race.txtFile.Text = Path.Combine(Folder, "locked.rac")).Single())
+        End Using
+        Assert.Empty(race.lstRace.Items)
     End Sub
 
     <Fact>
@@ -113,6 +139,9 @@ Public Class DialogTests
         Assert.True(csv.TopMost)
         csv.cmdProcess.PerformClick()
         Assert.Equal(sExpected, csv.lstProcessed.Items.Cast(Of String).ToArray())
+        ' A row is shown when selected; losing the selection shows nothing.
+        Assert.Equal({"Altitude: 100" & vbCrLf & "Leg Length: 5" & vbCrLf & "Cumulative Length: 5"}, Answer(Sub() csv.lstProcessed.SetSelected(1, True)))
+        Assert.Empty(Answer(Sub() csv.lstProcessed.ClearSelected()))
         csv.txtDesc.Text = "From GPS"
         Assert.Empty(Answer(Sub() csv.cmdSave.PerformClick(), Path.Combine(Folder, "gps")))
         Assert.True(csv.IsDisposed)

@@ -40,6 +40,8 @@ Public Class RaceTests
 
     <Fact>
     Public Sub LegMovedToNotSelectedAndBackChangesTheTotal()
+        ' A feet abbreviation with neither "ft" nor "m" in it.
+        File.WriteAllLines("GPS.ini", {"1", "3", "5", "feet", "mi", "5280"})
         LoadHillRace()
         Dim sSecond As String = Legs()(1)
         main.lstRaces.SetSelected(1, True)
@@ -170,6 +172,9 @@ Public Class RaceTests
         Assert.Equal(3, ReadGPSIni()("AltitudeColumn"))
         File.WriteAllLines("GPS.ini", {"0", "2", "4", "ft", "mi"})
         Assert.Equal(3, ReadGPSIni()("AltitudeColumn"))
+        Using lock As New FileStream("Treadmill.ini", FileMode.Open, FileAccess.Read, FileShare.None)
+            Assert.Equal(10.0, CDbl(ReadTreadmillIni()("MaxIncline")))
+        End Using
     End Sub
 
     <Fact>
