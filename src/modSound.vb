@@ -26,22 +26,22 @@ Module modSound
             PhaseHex(0) = New String(Chr(0), 176)
         End If
         Dim i As Short
-        Dim huge As Single, temp As Single, temp2 As Single
+        Dim amplitude As Single, angleStep As Single, sample As Single
         Dim sHex As String
-        Dim I5 As String
+        Dim sSamples As String
 
-        I5 = ""
+        sSamples = ""
 
-        huge = 32768.0
-        temp = 0.28495!
+        amplitude = 32768.0
+        angleStep = 0.28495!
 
         For i = 1 To 88
-            temp2 = Math.Sin(i * temp) * huge
+            sample = Math.Sin(i * angleStep) * amplitude
             ' Negative samples are folded into the unsigned range so that Hex gives at most four
             ' digits.
-            If temp2 < 0 Then temp2 = 65536.0 + temp2
+            If sample < 0 Then sample = 65536.0 + sample
 
-            sHex = Hex(temp2)
+            sHex = Hex(sample)
 
             ' must be 4 digits for MSB/LSB
             While Len(sHex) < 4
@@ -50,19 +50,19 @@ Module modSound
 
             If Stereo Then
                 ' The low byte is written first. In stereo the same sample goes to both channels.
-                I5 = I5 & Right(sHex, 2) & Left(sHex, 2) & Right(sHex, 2) & Left(sHex, 2)
+                sSamples = sSamples & Right(sHex, 2) & Left(sHex, 2) & Right(sHex, 2) & Left(sHex, 2)
             Else
-                I5 = I5 & Right(sHex, 2) & Left(sHex, 2)
+                sSamples = sSamples & Right(sHex, 2) & Left(sHex, 2)
             End If
         Next i
 
         ' The hex text becomes raw characters, one per byte.
-        PhaseHex(1) = StringToHex(I5)
+        PhaseHex(1) = HexToString(sSamples)
 
         If Stereo Then
-            sWaveHeader = StringToHex("52494646C48C000057415645666D7420100000000100020044AC000010B102000400100064617461A08C0000")
+            sWaveHeader = HexToString("52494646C48C000057415645666D7420100000000100020044AC000010B102000400100064617461A08C0000")
         Else
-            sWaveHeader = StringToHex("524946467446000057415645666D7420100000000100010044AC000088580100020010006461746150460000")
+            sWaveHeader = HexToString("524946467446000057415645666D7420100000000100010044AC000088580100020010006461746150460000")
         End If
 
         Exit Sub
@@ -150,17 +150,15 @@ initWaveError:
                 Inclination = 171
             Case 300
                 Inclination = 172
-            Case Else
-                Inclination = Inclination
         End Select
 
         ' The check value is the sum after remapping. Example: speed 30 with inclination 0 gives
         ' 30 + 245 = 275.
         iFirstByte = CShort(Speed + Inclination)
 
-        sSpd = DecodePulses("01", Speed)
-        sInc = DecodePulses("01", Inclination)
-        sTot = DecodePulses("01", iFirstByte)
+        sSpd = EncodePulses("01", Speed)
+        sInc = EncodePulses("01", Inclination)
+        sTot = EncodePulses("01", iFirstByte)
 
         ' add header
         sTotal = sWaveHeader
@@ -203,17 +201,16 @@ MakeWaveStringError:
     Private Function CreateWavPulses(ByVal strPulse As String) As String
         On Error GoTo CreateWavePulsesError
 
-        Dim strTotal As String, sTemp As String
+        Dim strTotal As String
         strTotal = ""
-        sTemp = strPulse
         ' Every character becomes one block, and anything other than "0" counts as a 1.
-        Do Until sTemp = ""
-            If Left(sTemp, 1) = "0" Then
+        Do Until strPulse = ""
+            If Left(strPulse, 1) = "0" Then
                 strTotal = strTotal & PhaseHex(0)
             Else
                 strTotal = strTotal & PhaseHex(1)
             End If
-            sTemp = Right(sTemp, Len(sTemp) - 1)
+            strPulse = Right(strPulse, Len(strPulse) - 1)
         Loop
 
         CreateWavPulses = strTotal
@@ -227,8 +224,8 @@ CreateWavePulsesError:
     ''' padded to 10 characters. PulseValue must be zero or more. Example: 5 gives "011" + "0" +
     ''' "1", padded to "0110100000".
     ''' </summary>
-    Private Function DecodePulses(ByVal Starter As String, ByVal PulseValue As Short) As String
-        On Error GoTo DecodePulsesError
+    Private Function EncodePulses(ByVal Starter As String, ByVal PulseValue As Short) As String
+        On Error GoTo EncodePulsesError
 
         Dim Ones As String, i As Short
 
@@ -258,28 +255,28 @@ CreateWavePulsesError:
             Ones = Ones & "0"
         Loop
 
-        DecodePulses = Ones
+        EncodePulses = Ones
         Exit Function
 
-DecodePulsesError:
+EncodePulsesError:
         MsgBox("DecodePulses: " & Err.Description)
     End Function
     ''' <summary>
     ''' Each pair of hex digits becomes one character with that code.
     ''' </summary>
-    Private Function StringToHex(ByVal SourceString As String) As String
-        On Error GoTo StringToHexError
+    Private Function HexToString(ByVal SourceHex As String) As String
+        On Error GoTo HexToStringError
 
-        Dim NewHex As String, Element As Short
-        NewHex = ""
-        For Element = 1 To Len(SourceString) Step 2
-            NewHex = NewHex & Chr(CInt("&H" & Mid(SourceString, Element, 2)))
+        Dim NewString As String, Element As Short
+        NewString = ""
+        For Element = 1 To Len(SourceHex) Step 2
+            NewString = NewString & Chr(CInt("&H" & Mid(SourceHex, Element, 2)))
         Next
 
-        StringToHex = NewHex
+        HexToString = NewString
         Exit Function
 
-StringToHexError:
+HexToStringError:
         MsgBox("StringToHex: " & Err.Description)
     End Function
 
