@@ -43,7 +43,7 @@ Partial Class frmTreadmillTracks
     Public WithEvents Feet As System.Windows.Forms.MenuItem
     Public WithEvents Mile As System.Windows.Forms.MenuItem
     Public WithEvents Factor As System.Windows.Forms.MenuItem
-    Public WithEvents SettingS As System.Windows.Forms.MenuItem
+    Public WithEvents Settings As System.Windows.Forms.MenuItem
     Public WithEvents Manual As System.Windows.Forms.MenuItem
     Public WithEvents Copy As System.Windows.Forms.MenuItem
     Public WithEvents GPS As System.Windows.Forms.MenuItem
@@ -85,7 +85,7 @@ Partial Class frmTreadmillTracks
         Me.SelectRace = New System.Windows.Forms.MenuItem
         Me.RaceSep = New System.Windows.Forms.MenuItem
         Me.ExitRace = New System.Windows.Forms.MenuItem
-        Me.SettingS = New System.Windows.Forms.MenuItem
+        Me.Settings = New System.Windows.Forms.MenuItem
         Me.InclineMin = New System.Windows.Forms.MenuItem
         Me.InclineMax = New System.Windows.Forms.MenuItem
         Me.InclineInc = New System.Windows.Forms.MenuItem
@@ -341,7 +341,7 @@ Partial Class frmTreadmillTracks
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Race, Me.SettingS, Me.Setup, Me.Help})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Race, Me.Settings, Me.Setup, Me.Help})
         '
         'Race
         '
@@ -364,11 +364,11 @@ Partial Class frmTreadmillTracks
         Me.ExitRace.Index = 2
         Me.ExitRace.Text = "E&xit"
         '
-        'SettingS
+        'Settings
         '
-        Me.SettingS.Index = 1
-        Me.SettingS.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.InclineMin, Me.InclineMax, Me.InclineInc, Me.SpeedMin, Me.SpeedMax, Me.SendTone, Me.SettingSep, Me.Feet, Me.Mile, Me.Factor})
-        Me.SettingS.Text = "&Settings"
+        Me.Settings.Index = 1
+        Me.Settings.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.InclineMin, Me.InclineMax, Me.InclineInc, Me.SpeedMin, Me.SpeedMax, Me.SendTone, Me.SettingSep, Me.Feet, Me.Mile, Me.Factor})
+        Me.Settings.Text = "&Settings"
         '
         'InclineMin
         '

@@ -122,15 +122,14 @@ SetupFrm:
     End Sub
 	
     Private Sub cmdStart_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdStart.Click
-        Dim bOk As Boolean
-        Dim dummy As Double
+        Dim dStartSpeed As Double
         Dim bStartOk As Boolean
 
         ' Only a positive number is required here; the minimum and maximum speed are enforced in
         ' txtSpeed_Leave.
         If IsNumeric(txtSpeed.Text) Then
-            dummy = CDbl(txtSpeed.Text)
-            If dummy = 0 Or dummy < 0 Then
+            dStartSpeed = CDbl(txtSpeed.Text)
+            If dStartSpeed = 0 Or dStartSpeed < 0 Then
                 bStartOk = False
             Else
                 bStartOk = True
@@ -210,11 +209,11 @@ SetupFrm:
         If iPos > 0 Then s = VB.Trim(Mid(s, 1, iPos - 1))
         dIncline = CDbl(s)
 
-230:    Dim iSs, iSi As Short
+230:    Dim iSpeedTenths, iInclineTenths As Short
 
         ' Speed and incline are sent as tenths, truncated: 6.5 mph gives 65 and 2.5% gives 25.
-        iSs = Int(CDbl(txtSpeed.Text) * 10)
-        iSi = Int(dIncline * 10)
+        iSpeedTenths = Int(CDbl(txtSpeed.Text) * 10)
+        iInclineTenths = Int(dIncline * 10)
 
 300:    If lTime = 0 Then
             lTime = Int(dLeg / dMph)
@@ -235,7 +234,7 @@ SetupFrm:
         tmrLeg.Interval = 1000
         tmrLeg.Enabled = True
 
-400:    SendSound(iSs, iSi)
+400:    SendSound(iSpeedTenths, iInclineTenths)
         Exit Sub
 
 RunLegErr:
@@ -374,7 +373,7 @@ SetupFrm:
     Private Sub Reset()
         Setup.Enabled = True
         Setup.Visible = True
-        SettingS.Enabled = True
+        Settings.Enabled = True
         Help.Enabled = True
         Race.Enabled = True
         SelectRace.Enabled = True
@@ -425,7 +424,7 @@ SetupFrm:
 
     ''' <summary>
     ''' Draws the race as one chart column with one row per bar, each bar as high as the leg's
-    ''' incline. A leg gets about one bar per iScl feet, and at least one. Rows are numbered from 1,
+    ''' incline. A leg gets about one bar per iScale feet, and at least one. Rows are numbered from 1,
     ''' and RowCount grows as rows are added.
     ''' </summary>
     Private Sub LoadGraph()
@@ -433,17 +432,12 @@ SetupFrm:
 
 	    Dim dLength As double
 	    Dim dIncline As double
-	    Dim dPrev As double
 
 	    Dim i As Short
 	    Dim iPos As Short
-	    Dim iSpace As Short
-	    Dim iLength As Short
-	    Dim iPrev As Short
-	    Dim iSch As Short
-	    Dim iScl As Short
-	    Dim iRowCount As Short
-	    Dim iMaxScl As Short
+	    Dim iBar As Short
+	    Dim iBars As Short
+	    Dim iScale As Short
 	    Dim sS As String
 
 100:    If lstRaces.Items.Count = 0 Then
@@ -465,47 +459,46 @@ SetupFrm:
         chrtRace.Plot.xGap = 0
         chrtRace.Plot.zGap = 0
 
-        Dim sEx, sI As String
+        Dim sLength, sIncline As String
 
 200:    chrtRace.RowCount = (lRowCount)
 
 210:    For i = 0 To lstRaces.Items.Count - 1
-            sEx = CStr(lstRaces.Items.Item(i))
-            Dim sArr() As String = Split(sEx, vbTab)
-220:        sEx = sArr(1)
+            Dim sArr() As String = Split(CStr(lstRaces.Items.Item(i)), vbTab)
+220:        sLength = sArr(1)
             ' Takes the text between the first and second spaces, e.g. "Length: 123 ft" gives
             ' "123".
-            iPos = InStr(sEx, " ")
-            If iPos > 0 Then sEx = Mid(sEx, iPos + 1)
-            iPos = InStr(sEx, " ")
-            If iPos > 0 Then sEx = Mid(sEx, 1, iPos - 1)
-            dLength = CDbl(sEx)
+            iPos = InStr(sLength, " ")
+            If iPos > 0 Then sLength = Mid(sLength, iPos + 1)
+            iPos = InStr(sLength, " ")
+            If iPos > 0 Then sLength = Mid(sLength, 1, iPos - 1)
+            dLength = CDbl(sLength)
 
-230:        sI = sArr(2)
-            iPos = InStr(sI, " ")
-            If iPos > 0 Then sI = Mid(sI, iPos + 1)
-            iPos = InStr(sI, "%")
-            If iPos > 0 Then sI = Mid(sI, 1, iPos - 1)
-            dIncline = CDbl(sI)
+230:        sIncline = sArr(2)
+            iPos = InStr(sIncline, " ")
+            If iPos > 0 Then sIncline = Mid(sIncline, iPos + 1)
+            iPos = InStr(sIncline, "%")
+            If iPos > 0 Then sIncline = Mid(sIncline, 1, iPos - 1)
+            dIncline = CDbl(sIncline)
 
-300:        iScl = iGraphMedium
+300:        iScale = iGraphMedium
             ' Bar scale depends on the whole race length. With FeetToMile 5280, under 2640 ft uses
             ' 100 ft per bar, over 15840 ft uses 2000, and anything else uses 1000.
             If iFactor > 0 Then
                 If dTotalLengthFeet < iFactor / 2 Then
-                    iScl = iGraphSmall
+                    iScale = iGraphSmall
                 End If
                 If dTotalLengthFeet > iFactor * 3 Then
-                    iScl = iGraphLarge
+                    iScale = iGraphLarge
                 End If
             End If
 
-310:        If dLength < iScl Then
-                iSch = 1
+310:        If dLength < iScale Then
+                iBars = 1
             Else
                 ' CShort rounds to the nearest whole number, halves to even: at 1000 per bar, 2500
                 ' ft gives 2 bars and 3500 ft gives 4.
-                iSch = CShort(dLength / iScl)
+                iBars = CShort(dLength / iScale)
             End If
 
 320:        sS = " "
@@ -518,7 +511,7 @@ SetupFrm:
                 If i = 0 Then sS = Chr(7)
             End If
 
-330:        For iSpace = 0 To iSch - 1
+330:        For iBar = 0 To iBars - 1
                 chrtRace.RowCount = (lRowCount)
 
 340:            chrtRace.Column = (1)
@@ -623,7 +616,7 @@ SetupFrm:
     Public Sub FileSelected()
         If ReadFile() Then
             txtSpeed.Visible = True
-            SettingS.Enabled = False
+            Settings.Enabled = False
             Help.Enabled = False
             SelectRace.Enabled = False
             Setup.Enabled = False
@@ -659,14 +652,7 @@ SetupFrm:
 
         Dim iLeg As Short
 
-        Dim sIncline, sLength As String
-
-        Dim sGPSFactorAbb As String
-        Dim sRound As String
-        Dim dRound As Double
-        Dim iRound As Short
         Dim sData As String
-        Dim lLineCount As Integer
 
         Dim arrStr() As String
 
@@ -828,7 +814,6 @@ SetupFrm:
         Dim iPos As Short
         Dim i As Short
         Dim s As String
-        Dim sName As String
         Dim iNumberFrom, iNumberTo, iLength, iSelected As Short
         Dim dLength As Double
 
@@ -906,7 +891,6 @@ SetupFrm:
         Dim iPos As Short
         Dim i As Short
         Dim s As String
-        Dim sName As String
         Dim iNumberFrom, iNumberTo, iLength, iSelected As Short
         Dim dLength As Double
 
@@ -1039,36 +1023,36 @@ SetupFrm:
 	End Sub
 
     Private Sub tmrLeg_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tmrLeg.Tick
-        Dim lSeconds As Integer
-        Dim lMinutes As Integer
+        Dim lLegMinutes As Integer
+        Dim lRaceMinutes As Integer
 
-        Dim ls As Integer
-        Dim lm As Integer
+        Dim lLegSeconds As Integer
+        Dim lRaceSeconds As Integer
 
         Dim sS As String
 
         lTime = lTime - 1
         If lTime < 0 Then lTime = 0
         ' Minutes and seconds for display, e.g. 125 s shows "Leg : 2:05".
-        lSeconds = Int(lTime / 60)
-        ls = lTime Mod 60
+        lLegMinutes = Int(lTime / 60)
+        lLegSeconds = lTime Mod 60
 
         lTimeTotal = lTimeTotal - 1
         If lTimeTotal < 0 Then lTimeTotal = 0
-        lMinutes = Int(lTimeTotal / 60)
-        lm = lTimeTotal Mod 60
+        lRaceMinutes = Int(lTimeTotal / 60)
+        lRaceSeconds = lTimeTotal Mod 60
 
         dLegDone = dLegDone + dSpeed
         dTotalDone = dTotalDone + dSpeed
 
-        sS = Trim(Str(ls))
+        sS = Trim(Str(lLegSeconds))
         If Len(sS) = 1 Then sS = "0" & sS
-        sS = "Leg : " & Trim(Str(lSeconds)) & ":" & sS
+        sS = "Leg : " & Trim(Str(lLegMinutes)) & ":" & sS
         lblTimer.Text = sS
 
-        sS = Trim(Str(lm))
+        sS = Trim(Str(lRaceSeconds))
         If Len(sS) = 1 Then sS = "0" & sS
-        sS = "Race: " & Trim(Str(lMinutes)) & ":" & sS
+        sS = "Race: " & Trim(Str(lRaceMinutes)) & ":" & sS
         lblTimerTotal.Text = sS
 
         If lTime < 1 Then
@@ -1111,9 +1095,6 @@ SetupFrm:
         If StrComp(sPrevSpeed, txtSpeed.Text) = 0 Then Exit Sub
 
         Dim dSpeed As Double
-        Dim dRound As Double
-        Dim dFactor As Double
-        Dim dRace As Double
         Dim dDone As Double
 
         ' A rejected or invalid entry reverts to sPrevSpeed. Rounding to one decimal affects only
