@@ -121,17 +121,12 @@ Friend Class frmCopy
 	' Destination directory change: just reset path
 	Private Sub dirDest_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles dirDest.Change
 		
-		Dim DestPath As String
-		DestPath = dirDest.Path
-		
 	End Sub
 	
 	' Change path in files list box
 	Private Sub dirRaces_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles dirRaces.Change
 		
-		Dim SourcePath As String
-		SourcePath = dirRaces.Path
-		filRaces.Path = SourcePath
+		filRaces.Path = dirRaces.Path
 		filRaces.Refresh()
 		
 	End Sub

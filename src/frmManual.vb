@@ -102,7 +102,7 @@ Friend Class frmManual
 	End Sub
 
 	Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
-		Call Reset_Renamed()
+		Call Reset()
 		Me.Close()
 	End Sub
 
@@ -220,11 +220,11 @@ Friend Class frmManual
 	End Sub
 
 	Private Sub frmManual_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-		Reset_Renamed()
+		Reset()
 
 	End Sub
 
-	Private Sub Reset_Renamed()
+	Private Sub Reset()
 		lstRace.Items.Clear()
 		' The hidden box holds the running total in feet. Its TextChanged event refreshes the
 		' visible miles total.

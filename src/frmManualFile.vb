@@ -76,16 +76,16 @@ Friend Class frmManualFile
 			strFile = strFile & "rac"
 		End If
 		'
-		'Note: have to be asther an rac extension...
+		'Note: must have an rac extension...
 		strText = Mid(strFile, Len(strFile) - 3, 4)
 		' The comparison ignores case; a name that is only ".rac", alone or after a slash such as
 		' "C:\.rac", is rejected.
 		If StrComp(strText, ".rac", 1) <> 0 Then
-			GoTo LTreadmiller
+			GoTo LBadExtension
 		Else
 			strText = Mid("\" & strFile, Len(strFile) - 3, 5)
 			If StrComp(strText, "\" & ".rac", 1) = 0 Or StrComp(strText, "/" & ".rac", 1) = 0 Then
-				GoTo LTreadmiller
+				GoTo LBadExtension
 			End If
 		End If
 		' This form closes before frmManual is shown and given the path.
@@ -93,18 +93,16 @@ Friend Class frmManualFile
 		frmManual.DefInstance.Show()
 		frmManual.DefInstance.txtFile.Text = strFile
 		GoTo LExitSub
-LTreadmiller: 
+LBadExtension: 
 		MsgBox("File does not have an rac extension", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "File Name Error")
 		
 LExitSub: 
 	End Sub
 	
 	Private Sub dirRaces_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles dirRaces.Change
-		Dim strDirectroy As String
 		'
 		'Note: update file listbox...
-		strDirectroy = dirRaces.Path
-		filRaces.Path = strDirectroy
+		filRaces.Path = dirRaces.Path
 		filRaces.Refresh()
 		txtFile.Text = dirRaces.Path
 		' A drive root such as "C:\" already ends in a backslash; longer paths like "C:\Races" get
@@ -120,7 +118,7 @@ LExitSub:
 		
 		' If the drive cannot be read, the drive list returns to the drive of the current folder,
 		' e.g. "C:".
-		On Error GoTo LTN_005
+		On Error GoTo LDriveError
 		strHolder = drRaces.Drive
 		dirRaces.Path = strHolder
 		filRaces.Path = strHolder
@@ -131,7 +129,7 @@ LExitSub:
 999: 
 		Exit Sub
 		
-LTN_005: 
+LDriveError: 
 		strHolder = Mid(dirRaces.Path, 1, 2)
 		drRaces.Drive = strHolder
 		
