@@ -43,7 +43,7 @@ Friend Class frmAbout
 #End Region
 
     Private Sub frmAbout_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        lblVersion.Text = "Version 1.0"
+        lblVersion.Text = sVersion
         lblProductName.Text = Application.ProductName.ToString
     End Sub
     Private Sub lblCompanyProduct_Click(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -51,7 +51,7 @@ Friend Class frmGPSContents
     ''' <summary>
     ''' These starts are filled only for fixed-width files.
     ''' </summary>
-    Dim iFixedLength() As Short
+    Dim iFixedStart() As Short
     ''' <summary>
     ''' This must be set before the form loads, because Load copies it into lblGPS.
     ''' </summary>
@@ -147,24 +147,24 @@ Friend Class frmGPSContents
                 j = 1
                 Do While iStart > 0
                     ReDim Preserve sChar(k)
-                    ReDim Preserve iFixedLength(k)
+                    ReDim Preserve iFixedStart(k)
                     sChar(k) = Mid(sLine, 1, iStart - 1)
                     If k > 0 Then
                         j = InStr(j + Len(sChar(k - 1)), sFind, sChar(k), CompareMethod.Text)
                     Else
                         j = InStr(j, sFind, sChar(k), CompareMethod.Text)
                     End If
-                    iFixedLength(k) = j
+                    iFixedStart(k) = j
                     sLine = Trim(Mid(sLine, iStart))
                     iStart = InStr(1, sLine, "  ")
                     k = k + 1
                 Loop
                 ReDim Preserve sChar(k)
-                ReDim Preserve iFixedLength(k)
+                ReDim Preserve iFixedStart(k)
                 sChar(k) = sLine
                 ' The last column has no two-space gap after it, so its start is found by
                 ' searching back from the end of the header.
-                iFixedLength(k) = InStrRev(sFind, sLine)
+                iFixedStart(k) = InStrRev(sFind, sLine)
             End If
         End If
         'Have the character array now need to fill combo boxes for column choices
@@ -227,16 +227,16 @@ Friend Class frmGPSContents
                     s = lstUnprocessed.Items.Item(i)
                     ' The array holds one slot more than there are columns, so its upper bound is
                     ' above every column index.
-                    j = UBound(iFixedLength) + 1
+                    j = UBound(iFixedStart) + 1
                     ReDim sSplit(j)
-                    For k = LBound(iFixedLength) To UBound(iFixedLength)
-                        If k = UBound(iFixedLength) Then
-                            sSplit(k) = Trim(Mid(s, iFixedLength(k)))
+                    For k = LBound(iFixedStart) To UBound(iFixedStart)
+                        If k = UBound(iFixedStart) Then
+                            sSplit(k) = Trim(Mid(s, iFixedStart(k)))
                         Else
                             ' A column runs from its own start up to the next column's start; the
                             ' last one runs to the end of the line.
-                            iCol = iFixedLength(k + 1) - iFixedLength(k)
-                            sSplit(k) = Trim(Mid(s, iFixedLength(k), iCol))
+                            iCol = iFixedStart(k + 1) - iFixedStart(k)
+                            sSplit(k) = Trim(Mid(s, iFixedStart(k), iCol))
                         End If
                     Next k
                 End If
@@ -285,7 +285,7 @@ Friend Class frmGPSContents
                 'Check to see that remaining characters make number
                 If IsNumeric(sOrig) Then
                     dConv = sOrig
-                    dConv = CDbl(dConv * dictGPS.Item("FeetToMile"))
+                    dConv = dConv * dictGPS.Item("FeetToMile")
                 End If
             Else
                 sOrig = Trim(sOrig)
@@ -319,7 +319,7 @@ Friend Class frmGPSContents
         Dim i As Short
         Dim obj As System.IO.TextWriter
         Dim s As String
-        Dim ss(), sRace() As String
+        Dim sNextRace(), sRace() As String
         Dim dInclin As Double
         sFileName = sFileName & ".rac"
         obj = System.IO.File.CreateText(sFileName)
@@ -332,11 +332,11 @@ Friend Class frmGPSContents
                 ' Each incline uses this leg's altitude and the next leg's altitude. The last leg
                 ' has no next leg, so its own altitude is passed twice.
                 If i = lstProcessed.Items.Count - 1 Then
-                    ss = Split(lstProcessed.Items.Item(i), ";")
+                    sNextRace = Split(lstProcessed.Items.Item(i), ";")
                 Else
-                    ss = Split(lstProcessed.Items.Item(i + 1), ";")
+                    sNextRace = Split(lstProcessed.Items.Item(i + 1), ";")
                 End If
-                dInclin = InclineCalc(sRace(0), ss(0), sRace(1))
+                dInclin = InclineCalc(sRace(0), sNextRace(0), sRace(1))
                 ' The file has the description on its first line, then one incline;leg;cumulative
                 ' line per leg.
                 s = Trim(Str(dInclin)) & ";" & sRace(1) & ";" & sRace(2)
